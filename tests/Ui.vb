@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+
 ''' <summary>
 ''' Drives the plug-in's dialogs as a user would: a timer on the test's own thread answers each modal
 ''' dialog, in the order they open, while the code that opened it waits.
@@ -10,12 +13,22 @@ Friend Module Ui
     Sub Answer(start As Action, ParamArray answers As Action(Of Form)())
         Dim pending As New Queue(Of Action(Of Form))(answers)
         Dim answered As New HashSet(Of Form)
+        Dim failure As ExceptionDispatchInfo = Nothing
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
                                  Dim dlg = Application.OpenForms.Cast(Of Form).LastOrDefault()
                                  If dlg Is Nothing OrElse Not dlg.Visible OrElse answered.Contains(dlg) OrElse pending.Count = 0 Then Return
                                  answered.Add(dlg)
-                                 pending.Dequeue()(dlg)
+                                 Try
+                                     pending.Dequeue()(dlg)
+                                 Catch ex As Exception
+                                     ' Closes every dialog, so that the code that opened them goes on and the test can fail.
+                                     failure = ExceptionDispatchInfo.Capture(ex)
+                                     pending.Clear()
+                                     For Each shown In Application.OpenForms.Cast(Of Form).ToList()
+                                         shown.Close()
+                                     Next
+                                 End Try
                              End Sub
         tmr.Start()
         Try
@@ -23,6 +36,7 @@ Friend Module Ui
         Finally
             tmr.Dispose()
         End Try
+        failure?.Throw()
         Assert.Empty(pending)
     End Sub
 
@@ -56,6 +70,16 @@ Friend Module Ui
         Next
         Return Nothing
     End Function
+
+    ''' <summary>A left click on the middle of the cell's content, as the control gets it from the mouse.</summary>
+    Sub ClickCell(grid As DataGridView, row As Integer, column As Integer)
+        Dim cell = grid.GetCellDisplayRectangle(column, row, False).Location
+        Dim content = grid.Rows(row).Cells(column).ContentBounds
+        Dim at As New MouseEventArgs(MouseButtons.Left, 1, cell.X + content.X + content.Width \ 2, cell.Y + content.Y + content.Height \ 2, 0)
+        For Each handler In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {at})
+        Next
+    End Sub
 
     Function Rows(grid As DataGridView) As String()
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value} > {r.Cells(1).Value}").OrderBy(Function(s) s, StringComparer.Ordinal).ToArray()

@@ -1,0 +1,84 @@
+Imports System.Reflection
+Imports Autodesk.AutoCAD.ApplicationServices
+
+''' <summary>The DWG_Compare command on tests/data/Sample.dwg, its QA dialog answered as a user would.</summary>
+Public Class QATests
+    Private Shared ReadOnly MspLayers As String() = {
+        "0 > GOOD TO GO", "CENTER > LINE TYPE NON COMPLIANCE", "DOOR > LAYER COLOR NON COMPLIANCE", "EXTRA > NEW LAYER FOUND",
+        "GRID > MISSING LAYER", "ROAD > GOOD TO GO", "TEXT > LAYER COLOR NON COMPLIANCE", "WALL > GOOD TO GO"}
+    Private Shared ReadOnly MspBlocks As String() = {"CUSTOM > New Block", "NORTH > GOOD TO GO", "TITLE > Missing Block"}
+
+    Private Shared Sub DWG_Compare(answer As Action(Of Form))
+        Core.Application.DocumentManager.Open(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "Sample.dwg"))
+        Ui.Answer(Sub() Call New clsMelmedorCommands().DWG_Compare(), Sub(qa)
+                                                                     answer(qa)
+                                                                     Click(qa, "cmdClose")
+                                                                 End Sub)
+    End Sub
+
+    ''' <summary>The count boxes, then the labels, in the order the dialog shows them.</summary>
+    Private Shared Function Counts(qa As Form) As String()
+        Return {"txtMasterLayerCount", "txtDWGLayerCount", "txtLayerCompliant", "txtLYR_DRG_Missing", "txtLYR_DRG_BAD_Color",
+                "txtLYR_DRG_BAD_LineTyp", "txtLYR_DRG_BAD_LineWt", "txtNewLayer", "lblLYR_TBL_Missing", "lblLYR_TBL_BAD_Color",
+                "lblLYR_TBL_BAD_LineTyp", "lblLYR_TBL_BAD_LineWt", "lblBlocksTotal", "lblMissingBlocks", "lblBlocksNewBlocks",
+                "lblBlockCountInDrg"}.Select(Function(name) Find(Of Control)(qa, name).Text).ToArray()
+    End Function
+
+    Private Shared Function MspCounts() As String()
+        Return {"7", "7", "1", "1", "1", "0", "0", "1",
+                "Missing Layer In Table: 1", "Color Mis Match In Table: 1", "Line Type Mis Match In Table: 1", "Line Weight Mis Match In Table: 0",
+                "SDMP Template Count: 2", "Blocks Missing: 1", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}
+    End Function
+
+    <Fact>
+    Public Sub DWG_Compare_ChecksTheDrawingAgainstTheMspTemplate()
+        DWG_Compare(Sub(qa)
+                        Assert.Equal("Sample.dwg", Find(Of TextBox)(qa, "txtDrawingName").Text)
+                        Dim version = Find(Of TextBox)(qa, "txtDrawingVersion")
+                        Assert.Equal("AutoCAD 2018, (AC1032)", version.Text)
+                        Dim errors = CType(qa.GetType().GetProperty("err_MSP_Layers", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(qa), ErrorProvider)
+                        Assert.Equal("WRONG VERSION", errors.GetError(version))
+                        Dim spurious = Find(Of Label)(qa, "lblLineDetect")
+                        Assert.True(spurious.Visible)
+                        Assert.Equal("Spurious Entities: 3DPolyline (1Off) and Line (1Off) Detected.", spurious.Text)
+                        Assert.Equal(MspLayers, Rows(Find(Of DataGridView)(qa, "dgvLayers")))
+                        Assert.Equal(MspBlocks, Rows(Find(Of DataGridView)(qa, "dgvMSPBlock")))
+                        Assert.Equal(MspCounts(), Counts(qa))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DesignType_Spaces_RedoesGridsAndCountsAgainstThatTemplate()
+        DWG_Compare(Sub(qa)
+                        Dim designType = Find(Of ComboBox)(qa, "cboDesignType")
+                        designType.SelectedItem = "SPACES"
+                        Assert.Equal("SPACES Layers", Find(Of TabControl)(qa, "tabMSP_DATA").TabPages(0).Text)
+                        Assert.Equal({"0 > GOOD TO GO", "CENTER > NEW LAYER FOUND", "DOOR > GOOD TO GO", "EXTRA > NEW LAYER FOUND",
+                                      "ROAD > NEW LAYER FOUND", "ROOM > MISSING LAYER", "TEXT > LAYER COLOR NON COMPLIANCE", "WALL > GOOD TO GO"},
+                                     Rows(Find(Of DataGridView)(qa, "dgvLayers")))
+                        Assert.Equal({"CUSTOM > New Block", "NORTH > GOOD TO GO", "ROOM_TAG > Missing Block", "SEAT > Missing Block"},
+                                     Rows(Find(Of DataGridView)(qa, "dgvMSPBlock")))
+                        Assert.Equal({"5", "7", "1", "1", "1", "0", "0", "3",
+                                      "Missing Layer In Table: 1", "Color Mis Match In Table: 0", "Line Type Mis Match In Table: 0", "Line Weight Mis Match In Table: 1",
+                                      "SDMP Template Count: 3", "Blocks Missing: 2", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}, Counts(qa))
+
+                        designType.SelectedItem = "MSP"
+                        Assert.Equal("MSP Layers", Find(Of TabControl)(qa, "tabMSP_DATA").TabPages(0).Text)
+                        Assert.Equal(MspLayers, Rows(Find(Of DataGridView)(qa, "dgvLayers")))
+                        Assert.Equal(MspBlocks, Rows(Find(Of DataGridView)(qa, "dgvMSPBlock")))
+                        Assert.Equal(MspCounts(), Counts(qa))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LayerOverride_OnANewLayer_MovesItBetweenNewAndCompliant()
+        DWG_Compare(Sub(qa)
+                        Dim grid = Find(Of DataGridView)(qa, "dgvLayers")
+                        Dim extra = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells(1).Value = "NEW LAYER FOUND").Index
+                        ClickCell(grid, extra, 2)
+                        Assert.Equal({"2", "0"}, {Find(Of TextBox)(qa, "txtLayerCompliant").Text, Find(Of TextBox)(qa, "txtNewLayer").Text})
+                        ClickCell(grid, extra, 2)
+                        Assert.Equal({"1", "1"}, {Find(Of TextBox)(qa, "txtLayerCompliant").Text, Find(Of TextBox)(qa, "txtNewLayer").Text})
+                    End Sub)
+    End Sub
+End Class
