@@ -349,7 +349,7 @@ Public Class frmSpatial_Data_QA
                 ' zero.
                 i = System.Runtime.InteropServices.Marshal.ReleaseComObject(obj)
             Loop While i > 0
-        Catch myException As Autodesk.AutoCAD.Runtime.Exception
+        Catch myException As Exception
             obj = Nothing
         End Try
     End Sub
@@ -437,7 +437,7 @@ Public Class frmSpatial_Data_QA
         xlWorkSheet.Range("B3").Value = txtDrawingName.Text.ToString
         xlWorkSheet.Range("B4").Value = txtDrawingVersion.Text.ToString
         xlWorkSheet.Range("B5").Value = dicMelmedorDrawingInfo(2).ToString
-        If blnWrongVersion = True Then
+        If blnFinalVersion = False Then
             xlWorkSheet.Range("B4").Interior.Color = Color.IndianRed
             xlWorkSheet.Range("B5").Interior.Color = Color.IndianRed
         End If

@@ -1,5 +1,7 @@
+Imports System.Drawing
 Imports System.Reflection
 Imports Autodesk.AutoCAD.ApplicationServices
+Imports ClosedXML.Excel
 
 ''' <summary>The DWG_Compare command on tests/data/Sample.dwg, its QA dialog answered as a user would.</summary>
 Public Class QATests
@@ -81,4 +83,24 @@ Public Class QATests
                         Assert.Equal({"1", "1"}, {Find(Of TextBox)(qa, "txtLayerCompliant").Text, Find(Of TextBox)(qa, "txtNewLayer").Text})
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Export_WritesTheCountsIntoCompliantData()
+        DWG_Compare(Sub(qa) Click(qa, "cmdExportToExcel"))
+        Using book As New XLWorkbook(Melmedor_Temp_Path & Compliant_Data)
+            Dim layers = book.Worksheet("Layer Data")
+            Assert.Equal({"Sample.dwg", "AutoCAD 2018, (AC1032)", "AC1032", "7", "7", "1", "1", "1", "0", "0", "1", "1", "1", "0", "0"},
+                         {"B3", "B4", "B5", "B8", "B9", "B10", "B11", "B12", "B13", "B14", "B15", "E8", "E9", "E10", "E11"}.Select(Function(a) layers.Cell(a).GetString()))
+            Assert.Equal({"B3", "B4", "B11", "B12", "B15"}, Marked(layers))
+            Dim blocks = book.Worksheet("Block Data")
+            Assert.Equal({"Sample.dwg", "AutoCAD 2018, (AC1032)", "AC1032", "2", "1", "2", "1"},
+                         {"B3", "B4", "B5", "B8", "B9", "B10", "B11"}.Select(Function(a) blocks.Cell(a).GetString()))
+            Assert.Equal({"B4", "B5"}, Marked(blocks))
+        End Using
+    End Sub
+
+    Private Shared Function Marked(sheet As IXLWorksheet) As String()
+        Return sheet.CellsUsed(XLCellsUsedOptions.All).Where(Function(c) c.Style.Fill.BackgroundColor.Color.ToArgb() = Color.IndianRed.ToArgb()).
+            Select(Function(c) c.Address.ToStringRelative()).ToArray()
+    End Function
 End Class

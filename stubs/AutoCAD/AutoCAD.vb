@@ -16,10 +16,6 @@ Imports Autodesk.AutoCAD.EditorInput
 Imports Autodesk.AutoCAD.Runtime
 
 Namespace Autodesk.AutoCAD.Runtime
-    Public Class Exception
-        Inherits System.Exception
-    End Class
-
     Public Class RXClass
         Public ReadOnly Property Name As String
         Friend Sub New(name As String)
