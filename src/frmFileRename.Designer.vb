@@ -41,6 +41,7 @@ Partial Class frmFileRename
         Me.rdoAdd = New System.Windows.Forms.RadioButton()
         Me.cmdUpdateXML = New System.Windows.Forms.Button()
         Me.chkUpdateXML = New System.Windows.Forms.CheckBox()
+        Me.cmdRevert = New System.Windows.Forms.Button()
         CType(Me.dgvFileData, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.grpTagPosition.SuspendLayout()
         Me.grpTagOption.SuspendLayout()
@@ -218,12 +219,22 @@ Partial Class frmFileRename
         Me.chkUpdateXML.Text = "UpdateXML"
         Me.chkUpdateXML.UseVisualStyleBackColor = True
         '
+        'cmdRevert
+        '
+        Me.cmdRevert.Location = New System.Drawing.Point(391, 528)
+        Me.cmdRevert.Name = "cmdRevert"
+        Me.cmdRevert.Size = New System.Drawing.Size(75, 23)
+        Me.cmdRevert.TabIndex = 12
+        Me.cmdRevert.Text = "Revert"
+        Me.cmdRevert.UseVisualStyleBackColor = True
+        '
         'frmFileRename
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.AutoSize = True
         Me.ClientSize = New System.Drawing.Size(504, 618)
+        Me.Controls.Add(Me.cmdRevert)
         Me.Controls.Add(Me.chkUpdateXML)
         Me.Controls.Add(Me.cmdUpdateXML)
         Me.Controls.Add(Me.grpTagOption)
@@ -269,4 +280,5 @@ Partial Class frmFileRename
     Friend WithEvents rdoAdd As System.Windows.Forms.RadioButton
     Friend WithEvents cmdUpdateXML As System.Windows.Forms.Button
     Friend WithEvents chkUpdateXML As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdRevert As System.Windows.Forms.Button
 End Class

@@ -210,7 +210,7 @@ Public Class frmFileRename
 
     End Sub
 
-    Private Sub cmdRevert_Click(sender As Object, e As EventArgs)
+    Private Sub cmdRevert_Click(sender As Object, e As EventArgs) Handles cmdRevert.Click
         For Each item As KeyValuePair(Of String, String) In dicFileNamesCollection
             My.Computer.FileSystem.RenameFile(Path.Combine(SelectedFolderPath, item.Value), item.Key)
         Next

@@ -19,16 +19,21 @@ Friend Module Ui
                                  Dim dlg = Application.OpenForms.Cast(Of Form).LastOrDefault()
                                  If dlg Is Nothing OrElse Not dlg.Visible OrElse answered.Contains(dlg) OrElse pending.Count = 0 Then Return
                                  answered.Add(dlg)
-                                 Try
-                                     pending.Dequeue()(dlg)
-                                 Catch ex As Exception
-                                     ' Closes every dialog, so that the code that opened them goes on and the test can fail.
-                                     failure = ExceptionDispatchInfo.Capture(ex)
-                                     pending.Clear()
-                                     For Each shown In Application.OpenForms.Cast(Of Form).ToList()
-                                         shown.Close()
-                                     Next
-                                 End Try
+                                 Dim reply = pending.Dequeue()
+                                 ' Posted, so that the timer goes on to answer the dialogs that this answer opens.
+                                 dlg.BeginInvoke(New Action(
+                                     Sub()
+                                         Try
+                                             reply(dlg)
+                                         Catch ex As Exception
+                                             ' Closes every dialog, so that the code that opened them goes on and the test fails.
+                                             failure = ExceptionDispatchInfo.Capture(ex)
+                                             pending.Clear()
+                                             For Each shown In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+                                                 shown.Close()
+                                             Next
+                                         End Try
+                                     End Sub))
                              End Sub
         tmr.Start()
         Try
@@ -48,12 +53,16 @@ Friend Module Ui
         Find(Of Button)(owner, name).PerformClick()
     End Sub
 
+    Sub PressOK(dlg As Form)
+        dlg.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+    End Sub
+
     ''' <summary>Opens the folder dialog's tree down to the folder, selects it and presses OK.</summary>
     Function PickFolder(folder As String) As Action(Of Form)
         Return Sub(dlg)
                    Dim tree = dlg.Controls.OfType(Of TreeView).Single()
                    tree.SelectedNode = Reach(tree.Nodes, folder)
-                   dlg.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                   PressOK(dlg)
                End Sub
     End Function
 
