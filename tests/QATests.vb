@@ -5,10 +5,14 @@ Imports ClosedXML.Excel
 
 ''' <summary>The DWG_Compare command on tests/data/Sample.dwg, its QA dialog answered as a user would.</summary>
 Public Class QATests
-    Private Shared ReadOnly MspLayers As String() = {
+    ''' <summary>What the dialog shows against the MSP template, in the order Shown gives it.</summary>
+    Private Shared ReadOnly Msp As String() = {
         "0 > GOOD TO GO", "CENTER > LINE TYPE NON COMPLIANCE", "DOOR > LAYER COLOR NON COMPLIANCE", "EXTRA > NEW LAYER FOUND",
-        "GRID > MISSING LAYER", "ROAD > GOOD TO GO", "TEXT > LAYER COLOR NON COMPLIANCE", "WALL > GOOD TO GO"}
-    Private Shared ReadOnly MspBlocks As String() = {"CUSTOM > New Block", "NORTH > GOOD TO GO", "TITLE > Missing Block"}
+        "GRID > MISSING LAYER", "ROAD > GOOD TO GO", "TEXT > LAYER COLOR NON COMPLIANCE", "WALL > GOOD TO GO",
+        "CUSTOM > New Block", "NORTH > GOOD TO GO", "TITLE > Missing Block",
+        "7", "7", "1", "1", "1", "0", "0", "1",
+        "Missing Layer In Table: 1", "Color Mis Match In Table: 1", "Line Type Mis Match In Table: 1", "Line Weight Mis Match In Table: 0",
+        "SDMP Template Count: 2", "Blocks Missing: 1", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}
 
     Private Shared Sub DWG_Compare(answer As Action(Of Form))
         Core.Application.DocumentManager.Open(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "Sample.dwg"))
@@ -18,18 +22,13 @@ Public Class QATests
                                                                  End Sub)
     End Sub
 
-    ''' <summary>The count boxes, then the labels, in the order the dialog shows them.</summary>
-    Private Shared Function Counts(qa As Form) As String()
-        Return {"txtMasterLayerCount", "txtDWGLayerCount", "txtLayerCompliant", "txtLYR_DRG_Missing", "txtLYR_DRG_BAD_Color",
-                "txtLYR_DRG_BAD_LineTyp", "txtLYR_DRG_BAD_LineWt", "txtNewLayer", "lblLYR_TBL_Missing", "lblLYR_TBL_BAD_Color",
-                "lblLYR_TBL_BAD_LineTyp", "lblLYR_TBL_BAD_LineWt", "lblBlocksTotal", "lblMissingBlocks", "lblBlocksNewBlocks",
-                "lblBlockCountInDrg"}.Select(Function(name) Find(Of Control)(qa, name).Text).ToArray()
-    End Function
-
-    Private Shared Function MspCounts() As String()
-        Return {"7", "7", "1", "1", "1", "0", "0", "1",
-                "Missing Layer In Table: 1", "Color Mis Match In Table: 1", "Line Type Mis Match In Table: 1", "Line Weight Mis Match In Table: 0",
-                "SDMP Template Count: 2", "Blocks Missing: 1", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}
+    ''' <summary>The layer grid, the block grid, the count boxes, then the labels.</summary>
+    Private Shared Function Shown(qa As Form) As String()
+        Return Rows(Find(Of DataGridView)(qa, "dgvLayers")).Concat(Rows(Find(Of DataGridView)(qa, "dgvMSPBlock"))).Concat(
+            {"txtMasterLayerCount", "txtDWGLayerCount", "txtLayerCompliant", "txtLYR_DRG_Missing", "txtLYR_DRG_BAD_Color",
+             "txtLYR_DRG_BAD_LineTyp", "txtLYR_DRG_BAD_LineWt", "txtNewLayer", "lblLYR_TBL_Missing", "lblLYR_TBL_BAD_Color",
+             "lblLYR_TBL_BAD_LineTyp", "lblLYR_TBL_BAD_LineWt", "lblBlocksTotal", "lblMissingBlocks", "lblBlocksNewBlocks",
+             "lblBlockCountInDrg"}.Select(Function(name) Find(Of Control)(qa, name).Text)).ToArray()
     End Function
 
     <Fact>
@@ -43,9 +42,7 @@ Public Class QATests
                         Dim spurious = Find(Of Label)(qa, "lblLineDetect")
                         Assert.True(spurious.Visible)
                         Assert.Equal("Spurious Entities: 3DPolyline (1Off) and Line (1Off) Detected.", spurious.Text)
-                        Assert.Equal(MspLayers, Rows(Find(Of DataGridView)(qa, "dgvLayers")))
-                        Assert.Equal(MspBlocks, Rows(Find(Of DataGridView)(qa, "dgvMSPBlock")))
-                        Assert.Equal(MspCounts(), Counts(qa))
+                        Assert.Equal(Msp, Shown(qa))
                     End Sub)
     End Sub
 
@@ -56,19 +53,15 @@ Public Class QATests
                         designType.SelectedItem = "SPACES"
                         Assert.Equal("SPACES Layers", Find(Of TabControl)(qa, "tabMSP_DATA").TabPages(0).Text)
                         Assert.Equal({"0 > GOOD TO GO", "CENTER > NEW LAYER FOUND", "DOOR > GOOD TO GO", "EXTRA > NEW LAYER FOUND",
-                                      "ROAD > NEW LAYER FOUND", "ROOM > MISSING LAYER", "TEXT > LAYER COLOR NON COMPLIANCE", "WALL > GOOD TO GO"},
-                                     Rows(Find(Of DataGridView)(qa, "dgvLayers")))
-                        Assert.Equal({"CUSTOM > New Block", "NORTH > GOOD TO GO", "ROOM_TAG > Missing Block", "SEAT > Missing Block"},
-                                     Rows(Find(Of DataGridView)(qa, "dgvMSPBlock")))
-                        Assert.Equal({"5", "7", "1", "1", "1", "0", "0", "3",
+                                      "ROAD > NEW LAYER FOUND", "ROOM > MISSING LAYER", "TEXT > LAYER COLOR NON COMPLIANCE", "WALL > GOOD TO GO",
+                                      "CUSTOM > New Block", "NORTH > GOOD TO GO", "ROOM_TAG > Missing Block", "SEAT > Missing Block",
+                                      "5", "7", "1", "1", "1", "0", "0", "3",
                                       "Missing Layer In Table: 1", "Color Mis Match In Table: 0", "Line Type Mis Match In Table: 0", "Line Weight Mis Match In Table: 1",
-                                      "SDMP Template Count: 3", "Blocks Missing: 2", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}, Counts(qa))
+                                      "SDMP Template Count: 3", "Blocks Missing: 2", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}, Shown(qa))
 
                         designType.SelectedItem = "MSP"
                         Assert.Equal("MSP Layers", Find(Of TabControl)(qa, "tabMSP_DATA").TabPages(0).Text)
-                        Assert.Equal(MspLayers, Rows(Find(Of DataGridView)(qa, "dgvLayers")))
-                        Assert.Equal(MspBlocks, Rows(Find(Of DataGridView)(qa, "dgvMSPBlock")))
-                        Assert.Equal(MspCounts(), Counts(qa))
+                        Assert.Equal(Msp, Shown(qa))
                     End Sub)
     End Sub
 
