@@ -43,7 +43,7 @@ Public Class MelmedorCommonTests
 
     <Fact>
     Public Sub Populate_MSP_Block_LeavesOutLayouts()
-        clsMelmedorCommon.Populate_MSP_Block(Write("AutoCAD_MSP_Template.dwt", "AC1027",
+        clsMelmedorCommon.Populate_MSP_Block(Write("AutoCAD_MSP_Template.dwt",
             "BLOCK *Model_Space", "BLOCK TREE", "BLOCK *Paper_Space0", "BLOCK NORTH"))
         Assert.Equal({"NORTH", "TREE"}, lstMSP_DWT_Block_Names)
     End Sub
