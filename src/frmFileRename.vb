@@ -93,7 +93,7 @@ Public Class frmFileRename
                     Dim dwgNewName = String.Empty
                     ' Every file in the folder is listed. Replace drops every occurrence of
                     ' "CODE_", not only the leading one, and files without it map to their own
-                    ' name.
+                    ' name, which Update File Name and Revert leave alone.
                     dwgNewName = dwgFileNameWithExtension.Replace(txtBatchGeoCode.Text & "_", "")
                     dicFileNamesCollection.Add(dwgFileNameWithExtension, dwgNewName)
                 Next
@@ -158,6 +158,7 @@ Public Class frmFileRename
         Dim dicNewFileNamesCollection = New Dictionary(Of String, String)
         XMLFiles = New List(Of String)
         For Each item As KeyValuePair(Of String, String) In dicFileNamesCollection
+            If item.Key = item.Value Then Continue For
             My.Computer.FileSystem.RenameFile(Path.Combine(SelectedFolderPath, item.Key), item.Value)
 
             If Path.GetExtension(item.Value) = ".xml" Then XMLFiles.Add(item.Value)
@@ -212,6 +213,7 @@ Public Class frmFileRename
 
     Private Sub cmdRevert_Click(sender As Object, e As EventArgs) Handles cmdRevert.Click
         For Each item As KeyValuePair(Of String, String) In dicFileNamesCollection
+            If item.Key = item.Value Then Continue For
             My.Computer.FileSystem.RenameFile(Path.Combine(SelectedFolderPath, item.Value), item.Key)
         Next
     End Sub

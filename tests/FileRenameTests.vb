@@ -68,6 +68,21 @@ Public Class FileRenameTests
     End Sub
 
     <Fact>
+    Public Sub Remove_LeavesFilesWithoutTheCodeAlone_ThenRevert()
+        Rename_File(Sub(dlg)
+                        Choose(dlg)
+                        Click(dlg, "cmdRename")
+                        Find(Of RadioButton)(dlg, "rdoRemove").PerformClick()
+                        Click(dlg, "cmdRename")
+                        Assert.Equal({"AB_12.dwg", "AB_12.pdf", "AB_12.xml", "ZZ.txt"}, Files())
+                        Assert.Equal("AB_12.xml", Identifier("AB_12.xml"))
+                        Click(dlg, "cmdRevert")
+                        Click(dlg, "cmdClose")
+                    End Sub, PickFolder(folder), AddressOf PressOK, AddressOf PressOK)
+        Assert.Equal({"XY_AB_12.dwg", "XY_AB_12.pdf", "XY_AB_12.xml", "ZZ.txt"}, Files())
+    End Sub
+
+    <Fact>
     Public Sub UpdateXmlData_SetsEachIdentifierToItsFileName()
         File.Copy(Path.Combine(folder, "AB-12.xml"), Path.Combine(folder, "CD_34.xml"))
         Rename_File(Sub(dlg)
