@@ -25,6 +25,8 @@ Public Class frmSpatial_Data_QA
         If e.ColumnIndex = 2 Then
             If e.RowIndex < 0 Then Exit Sub
             Dim Chk As DataGridViewCheckBoxCell = dgvLayers.Rows(e.RowIndex).Cells(e.ColumnIndex)
+            ' The grey tick box of a template layer is read-only, but its click is still raised.
+            If Chk.ReadOnly Then Exit Sub
             If Chk.EditedFormattedValue = True Then
                 CompliantLayer += 1
                 NewLayer -= 1
@@ -50,6 +52,22 @@ Public Class frmSpatial_Data_QA
             tabMSP_DATA.TabPages(1).Text = "SPACES Blocks"
             Update_MSP_DataGrid(dicSpaces_Layer_Names, lstSpaces_DWT_Block_Names)
         End If
+        ' Only rows marked as new layers get an editable override tick box. The counters in
+        ' dgvLayers_CellContentClick rely on no other row being tickable, so this runs each time
+        ' the grid is rebuilt.
+        For i = 0 To dgvLayers.RowCount - 1
+            If i Mod 2 > 0 Then
+                dgvLayers.Rows(i).DefaultCellStyle.BackColor = Color.PowderBlue
+            End If
+            If dgvLayers.Rows(i).Cells(1).Value = "NEW LAYER FOUND" Then
+                dgvLayers.Rows(i).Cells(2).ReadOnly = False
+                dgvLayers.Rows(i).Cells(2).Style.BackColor = SystemColors.Window
+            Else
+                dgvLayers.Rows(i).Cells(2).ReadOnly = True
+                dgvLayers.Rows(i).Cells(2).Style.BackColor = Color.Gray
+            End If
+
+        Next
     End Sub
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Me.Close()
@@ -147,27 +165,29 @@ Public Class frmSpatial_Data_QA
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LAYER COLOR NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 DrgColorMisMatch += 1
-                NONCompliantLayer += 1
+                If Not blnNonCompliant Then NONCompliantLayer += 1
             ElseIf expr2 = (dicActive_DWG_Layers.ContainsKey(kvp.Key) AndAlso UCase(dicActive_DWG_Layers(kvp.Key).ToList()(1).ToString) <> "BYLAYER") Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LINE TYPE NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 DrgLineTypeMisMatch += 1
-                NONCompliantLayer += 1
+                If Not blnNonCompliant Then NONCompliantLayer += 1
             ElseIf expr2 = (dicActive_DWG_Layers.ContainsKey(kvp.Key) AndAlso UCase(dicActive_DWG_Layers(kvp.Key).ToList()(2).ToString) <> "BYLAYER") Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LINE WIGHT NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 DrgLineWtMisMatch += 1
-                NONCompliantLayer += 1
+                If Not blnNonCompliant Then NONCompliantLayer += 1
             End If
 
             dgvLayers.Rows.Add()
             intMspXcoord = 0
             intMspYcoord += 1
         Next
-        ' Worked example: 10 template layers, 7 pass the table check, 2 fail it and 1 of the 7
-        ' fails the drawing check. Then CompliantLayer = 7 - (2 + 1) = 4. The subtraction must
-        ' come after the loop, once both checks have counted.
-        CompliantLayer -= NONCompliantLayer
+        ' NONCompliantLayer counts each failing layer once. Only the layers that passed the table
+        ' check and failed the drawing check come off CompliantLayer. Worked example: 10 template
+        ' layers, 7 pass the table check, 2 fail it and 1 of the 7 fails the drawing check. Then
+        ' CompliantLayer = 7 - (3 - 2) = 6. The subtraction must come after the loop, once both
+        ' checks have counted.
+        CompliantLayer -= NONCompliantLayer - tblColorMisMatch - tblLineTypeMisMatch - tblLineWtMisMatch
         For Each kvp In dicExtraDWG_Layers
             dgvLayers(intMspXcoord, intMspYcoord).Value = kvp.Key.ToString
             dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Blue
@@ -287,8 +307,8 @@ Public Class frmSpatial_Data_QA
     Private Sub frmSpatial_Data_QA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cboDesignType.Items.Add("MSP")
         cboDesignType.Items.Add("SPACES")
-        ' Setting SelectedIndex raises SelectedIndexChanged, which fills both grids. It must come
-        ' before the row loop below, or that loop finds no rows to format.
+        ' Setting SelectedIndex raises SelectedIndexChanged, which fills both grids and sets which
+        ' override tick boxes can be ticked.
         cboDesignType.SelectedIndex = 0
         dgvLayers.Columns(0).ReadOnly = True
         dgvLayers.Columns(1).ReadOnly = True
@@ -320,23 +340,6 @@ Public Class frmSpatial_Data_QA
             lblLineDetect.Visible = True
             lblLineDetect.Text = "Spurious Entities: " & chkLineDetect
         End If
-
-        ' Only rows marked as new layers get an editable override tick box. The counters in
-        ' dgvLayers_CellContentClick rely on no other row being tickable. Switching design type
-        ' rebuilds the grid without running this loop again.
-        For i = 0 To dgvLayers.RowCount - 1
-            If i Mod 2 > 0 Then
-                dgvLayers.Rows(i).DefaultCellStyle.BackColor = Color.PowderBlue
-            End If
-            If dgvLayers.Rows(i).Cells(1).Value = "NEW LAYER FOUND" Then
-                dgvLayers.Rows(i).Cells(2).ReadOnly = False
-                dgvLayers.Rows(i).Cells(2).Style.BackColor = SystemColors.Window
-            Else
-                dgvLayers.Rows(i).Cells(2).ReadOnly = True
-                dgvLayers.Rows(i).Cells(2).Style.BackColor = Color.Gray
-            End If
-
-        Next
     End Sub
 
 #Region "Export Layer Data To Excel"
@@ -397,24 +400,24 @@ Public Class frmSpatial_Data_QA
         ' A drawing whose version code is not in the accepted list marks the name and version
         ' cells on the layer sheet.
         If blnFinalVersion = False Then
-            xlWorkSheet.Range("B3").Interior.Color = Color.IndianRed
-            xlWorkSheet.Range("B4").Interior.Color = Color.IndianRed
+            xlWorkSheet.Range("B3").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
+            xlWorkSheet.Range("B4").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
         End If
 
         If DrgMissingLayer > 0 Then
-            xlWorkSheet.Range("B11").Interior.Color = Color.IndianRed
+            xlWorkSheet.Range("B11").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
         End If
         If DrgColorMisMatch > 0 Then
-            xlWorkSheet.Range("B12").Interior.Color = Color.IndianRed
+            xlWorkSheet.Range("B12").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
         End If
         If DrgLineTypeMisMatch > 0 Then
-            xlWorkSheet.Range("B13").Interior.Color = Color.IndianRed
+            xlWorkSheet.Range("B13").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
         End If
         If DrgLineWtMisMatch > 0 Then
-            xlWorkSheet.Range("B14").Interior.Color = Color.IndianRed
+            xlWorkSheet.Range("B14").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
         End If
         If NewLayer > 0 Then
-            xlWorkSheet.Range("B15").Interior.Color = Color.IndianRed
+            xlWorkSheet.Range("B15").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
         End If
 
         '------------------------
@@ -438,8 +441,8 @@ Public Class frmSpatial_Data_QA
         xlWorkSheet.Range("B4").Value = txtDrawingVersion.Text.ToString
         xlWorkSheet.Range("B5").Value = dicMelmedorDrawingInfo(2).ToString
         If blnFinalVersion = False Then
-            xlWorkSheet.Range("B4").Interior.Color = Color.IndianRed
-            xlWorkSheet.Range("B5").Interior.Color = Color.IndianRed
+            xlWorkSheet.Range("B4").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
+            xlWorkSheet.Range("B5").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
         End If
 
         xlWorkSheet.Range("B8").Value = lstBlkCount.ToString

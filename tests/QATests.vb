@@ -10,7 +10,7 @@ Public Class QATests
         "0 > GOOD TO GO", "CENTER > LINE TYPE NON COMPLIANCE", "DOOR > LAYER COLOR NON COMPLIANCE", "EXTRA > NEW LAYER FOUND",
         "GRID > MISSING LAYER", "ROAD > GOOD TO GO", "TEXT > LAYER COLOR NON COMPLIANCE", "WALL > GOOD TO GO",
         "CUSTOM > New Block", "NORTH > GOOD TO GO", "TITLE > Missing Block",
-        "7", "7", "1", "1", "1", "0", "0", "1",
+        "7", "7", "3", "1", "1", "0", "0", "1",
         "Missing Layer In Table: 1", "Color Mis Match In Table: 1", "Line Type Mis Match In Table: 1", "Line Weight Mis Match In Table: 0",
         "SDMP Template Count: 2", "Blocks Missing: 1", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}
 
@@ -52,12 +52,16 @@ Public Class QATests
                         Dim designType = Find(Of ComboBox)(qa, "cboDesignType")
                         designType.SelectedItem = "SPACES"
                         Assert.Equal("SPACES Layers", Find(Of TabControl)(qa, "tabMSP_DATA").TabPages(0).Text)
-                        Assert.Equal({"0 > GOOD TO GO", "CENTER > NEW LAYER FOUND", "DOOR > GOOD TO GO", "EXTRA > NEW LAYER FOUND",
+                        Dim spaces = {"0 > GOOD TO GO", "CENTER > NEW LAYER FOUND", "DOOR > GOOD TO GO", "EXTRA > NEW LAYER FOUND",
                                       "ROAD > NEW LAYER FOUND", "ROOM > MISSING LAYER", "TEXT > LAYER COLOR NON COMPLIANCE", "WALL > GOOD TO GO",
                                       "CUSTOM > New Block", "NORTH > GOOD TO GO", "ROOM_TAG > Missing Block", "SEAT > Missing Block",
-                                      "5", "7", "1", "1", "1", "0", "0", "3",
+                                      "5", "7", "3", "1", "1", "0", "0", "3",
                                       "Missing Layer In Table: 1", "Color Mis Match In Table: 0", "Line Type Mis Match In Table: 0", "Line Weight Mis Match In Table: 1",
-                                      "SDMP Template Count: 3", "Blocks Missing: 2", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}, Shown(qa))
+                                      "SDMP Template Count: 3", "Blocks Missing: 2", "NEW Blocks(Table): 1", "Blocks In Drawing: 2"}
+                        Assert.Equal(spaces, Shown(qa))
+                        ' The rebuilt grid's template layers keep a grey tick box that changes nothing.
+                        ClickCell(Find(Of DataGridView)(qa, "dgvLayers"), 0, 2)
+                        Assert.Equal(spaces, Shown(qa))
 
                         designType.SelectedItem = "MSP"
                         Assert.Equal("MSP Layers", Find(Of TabControl)(qa, "tabMSP_DATA").TabPages(0).Text)
@@ -70,10 +74,14 @@ Public Class QATests
         DWG_Compare(Sub(qa)
                         Dim grid = Find(Of DataGridView)(qa, "dgvLayers")
                         Dim extra = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells(1).Value = "NEW LAYER FOUND").Index
+                        Dim counts = Function() {Find(Of TextBox)(qa, "txtLayerCompliant").Text, Find(Of TextBox)(qa, "txtNewLayer").Text}
                         ClickCell(grid, extra, 2)
-                        Assert.Equal({"2", "0"}, {Find(Of TextBox)(qa, "txtLayerCompliant").Text, Find(Of TextBox)(qa, "txtNewLayer").Text})
+                        Assert.Equal({"4", "0"}, counts())
                         ClickCell(grid, extra, 2)
-                        Assert.Equal({"1", "1"}, {Find(Of TextBox)(qa, "txtLayerCompliant").Text, Find(Of TextBox)(qa, "txtNewLayer").Text})
+                        Assert.Equal({"3", "1"}, counts())
+                        ' A template layer's tick box is grey, and a click on it changes nothing.
+                        ClickCell(grid, 0, 2)
+                        Assert.Equal({"3", "1"}, counts())
                     End Sub)
     End Sub
 
@@ -82,7 +90,7 @@ Public Class QATests
         DWG_Compare(Sub(qa) Click(qa, "cmdExportToExcel"))
         Using book As New XLWorkbook(Melmedor_Temp_Path & Compliant_Data)
             Dim layers = book.Worksheet("Layer Data")
-            Assert.Equal({"Sample.dwg", "AutoCAD 2018, (AC1032)", "AC1032", "7", "7", "1", "1", "1", "0", "0", "1", "1", "1", "0", "0"},
+            Assert.Equal({"Sample.dwg", "AutoCAD 2018, (AC1032)", "AC1032", "7", "7", "3", "1", "1", "0", "0", "1", "1", "1", "0", "0"},
                          {"B3", "B4", "B5", "B8", "B9", "B10", "B11", "B12", "B13", "B14", "B15", "E8", "E9", "E10", "E11"}.Select(Function(a) layers.Cell(a).GetString()))
             Assert.Equal({"B3", "B4", "B11", "B12", "B15"}, Marked(layers))
             Dim blocks = book.Worksheet("Block Data")

@@ -92,10 +92,10 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(owner As Range)
             Me.Owner = owner
         End Sub
-        ''' <summary>The fill, from the System.Drawing.Color given.</summary>
+        ''' <summary>The fill, from a numeric OLE colour (0x00BBGGRR), as Excel takes it.</summary>
         Public WriteOnly Property Color As Object
             Set(value As Object)
-                Owner.Cells.Style.Fill.BackgroundColor = XLColor.FromColor(value)
+                Owner.Cells.Style.Fill.BackgroundColor = XLColor.FromColor(System.Drawing.ColorTranslator.FromOle(CInt(value)))
                 Owner.Save()
             End Set
         End Property
