@@ -102,35 +102,36 @@ Public Class clsMelmedorCommon
             getAutoCADActiveDocument()
             If File.Exists(DWT_Template) = False Then Throw New Exception("DWT MISSING")
             Using acDoc.LockDocument
-                Dim db As Database = New Database(True, False)
-                db.ReadDwgFile(DWT_Template, System.IO.FileShare.Read, False, "")
-                Using acTrans As Transaction = db.TransactionManager.StartTransaction
-                    Dim acLyrTbl As LayerTable = acTrans.GetObject(db.LayerTableId, OpenMode.ForRead)
-                    For Each acObjID As ObjectId In acLyrTbl
-                        Dim strLayerName As String = String.Empty
-                        Dim lstColorLntpLnWt As New List(Of String)
-                        Dim acLyrTblRec As LayerTableRecord = TryCast(acTrans.GetObject(acObjID, OpenMode.ForRead, False), LayerTableRecord)
-                        strLayerName = acLyrTblRec.Name
-                        lstColorLntpLnWt.Add(acLyrTblRec.Color.ToString())
-                        Dim acLinTblRec As LinetypeTableRecord = TryCast(acTrans.GetObject(acLyrTblRec.LinetypeObjectId, OpenMode.ForRead), LinetypeTableRecord)
-                        lstColorLntpLnWt.Add(acLinTblRec.Name.ToString())
-                        lstColorLntpLnWt.Add(acLyrTblRec.LineWeight.ToString)
-                        dicLayerProperties.Add(strLayerName, lstColorLntpLnWt)
-                    Next
-                    ' Sorting only touches the strings already collected, so the transaction can
-                    ' be committed first.
-                    acTrans.Commit()
+                Using db As Database = New Database(True, False)
+                    db.ReadDwgFile(DWT_Template, System.IO.FileShare.Read, False, "")
+                    Using acTrans As Transaction = db.TransactionManager.StartTransaction
+                        Dim acLyrTbl As LayerTable = acTrans.GetObject(db.LayerTableId, OpenMode.ForRead)
+                        For Each acObjID As ObjectId In acLyrTbl
+                            Dim strLayerName As String = String.Empty
+                            Dim lstColorLntpLnWt As New List(Of String)
+                            Dim acLyrTblRec As LayerTableRecord = TryCast(acTrans.GetObject(acObjID, OpenMode.ForRead, False), LayerTableRecord)
+                            strLayerName = acLyrTblRec.Name
+                            lstColorLntpLnWt.Add(acLyrTblRec.Color.ToString())
+                            Dim acLinTblRec As LinetypeTableRecord = TryCast(acTrans.GetObject(acLyrTblRec.LinetypeObjectId, OpenMode.ForRead), LinetypeTableRecord)
+                            lstColorLntpLnWt.Add(acLinTblRec.Name.ToString())
+                            lstColorLntpLnWt.Add(acLyrTblRec.LineWeight.ToString)
+                            dicLayerProperties.Add(strLayerName, lstColorLntpLnWt)
+                        Next
+                        ' Sorting only touches the strings already collected, so the transaction can
+                        ' be committed first.
+                        acTrans.Commit()
 
-                    'SORT
-                    Dim lstLayerNames As List(Of String) = dicLayerProperties.Keys.ToList
-                    lstLayerNames.Sort()
-                    Dim dicSortedLayers As New Dictionary(Of String, List(Of String))
-                    For Each key As String In lstLayerNames
-                        dicSortedLayers.Add(key, dicLayerProperties(key))
-                    Next
-                    dicLayerProperties.Clear()
-                    dicLayerProperties = dicSortedLayers
+                        'SORT
+                        Dim lstLayerNames As List(Of String) = dicLayerProperties.Keys.ToList
+                        lstLayerNames.Sort()
+                        Dim dicSortedLayers As New Dictionary(Of String, List(Of String))
+                        For Each key As String In lstLayerNames
+                            dicSortedLayers.Add(key, dicLayerProperties(key))
+                        Next
+                        dicLayerProperties.Clear()
+                        dicLayerProperties = dicSortedLayers
 
+                    End Using
                 End Using
             End Using
         Catch ex As Exception
@@ -151,20 +152,21 @@ Public Class clsMelmedorCommon
     Public Shared Sub Populate_MSP_Block(ByVal DWT_Template As String)
         Dim lstBlocks As New List(Of String)
         Try
-            Dim db As Database = New Database(False, True)
-            db.ReadDwgFile(DWT_Template, System.IO.FileShare.Read, False, "")
-            Using acTrans As Transaction = db.TransactionManager.StartTransaction
-                Dim acBlkTbl As BlockTable = acTrans.GetObject(db.BlockTableId, OpenMode.ForRead)
-                For Each acObjID As ObjectId In acBlkTbl
-                    Dim acBlkTblRec As BlockTableRecord
-                    acBlkTblRec = acTrans.GetObject(acObjID, OpenMode.ForRead)
-                    Dim thing As String = acBlkTblRec.Name.ToString
-                    ' IsLayout skips the model space and paper space blocks; anonymous blocks are
-                    ' still listed.
-                    If acBlkTblRec.IsLayout = False Then lstBlocks.Add(acBlkTblRec.Name.ToString)
-                Next
-                acTrans.Commit()
-                lstBlocks.Sort()
+            Using db As Database = New Database(False, True)
+                db.ReadDwgFile(DWT_Template, System.IO.FileShare.Read, False, "")
+                Using acTrans As Transaction = db.TransactionManager.StartTransaction
+                    Dim acBlkTbl As BlockTable = acTrans.GetObject(db.BlockTableId, OpenMode.ForRead)
+                    For Each acObjID As ObjectId In acBlkTbl
+                        Dim acBlkTblRec As BlockTableRecord
+                        acBlkTblRec = acTrans.GetObject(acObjID, OpenMode.ForRead)
+                        Dim thing As String = acBlkTblRec.Name.ToString
+                        ' IsLayout skips the model space and paper space blocks; anonymous blocks are
+                        ' still listed.
+                        If acBlkTblRec.IsLayout = False Then lstBlocks.Add(acBlkTblRec.Name.ToString)
+                    Next
+                    acTrans.Commit()
+                    lstBlocks.Sort()
+                End Using
             End Using
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -171,7 +171,9 @@ Namespace Autodesk.AutoCAD.DatabaseServices
         Inherits SymbolTable
     End Class
 
+    ''' <summary>Holds no file open: ReadDwgFile reads the drawing whole, so Dispose has nothing to release.</summary>
     Public Class Database
+        Implements IDisposable
         Private ReadOnly Layers As New LayerTable
         Private ReadOnly Blocks As New BlockTable
         Friend ReadOnly Entities As New List(Of Entity)
@@ -191,6 +193,9 @@ Namespace Autodesk.AutoCAD.DatabaseServices
                 Return Blocks.Id
             End Get
         End Property
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
         Public Sub ReadDwgFile(fileName As String, fileSharing As FileShare, allowCPConversion As Boolean, password As String)
             Dim linetypes As New Dictionary(Of String, LinetypeTableRecord)
