@@ -59,8 +59,6 @@ Public Class frmFileRename
                     ' A drawing already starting with the code is skipped, and so are its
                     ' companions, so adding twice does not double the prefix.
                     If dwgFileNameWithExtension.StartsWith(txtBatchGeoCode.Text) Then Continue For
-                    ' Dictionary.Add throws ArgumentException on a repeated key, so a companion
-                    ' whose name contains two drawing names stops the preview.
                     dicFileNamesCollection.Add(dwgFileNameWithExtension, dwgNewName)
                     Dim extension As String = "*.pdf,*.xml"
                     For Each item1 In Directory.GetFiles(SelectedFolderPath, "*.*")
@@ -69,9 +67,9 @@ Public Class frmFileRename
                         Dim itemExtension As String = Path.GetExtension(item1)
                         Dim itemName = String.Empty
                         dwgNewName = String.Empty
-                        ' Both tests are case-sensitive substring tests. ".PDF" is not matched,
-                        ' and "AB_123.pdf" also matches drawing "AB_12".
-                        If Not extension.Contains(Path.GetExtension(itemNameWithExtension)) OrElse Not (itemNameWithoutExtension.Contains(dwgFileNameWithOutExtension) Or itemNameWithoutExtension.Contains(XMLFilePath)) Then Continue For
+                        ' Both tests are case-sensitive. ".PDF" is not matched, and the name up to
+                        ' its first dot must be the drawing's, so "AB_123.pdf" is not drawing "AB_12"'s.
+                        If Not extension.Split(","c).Contains("*" & Path.GetExtension(itemNameWithExtension)) OrElse Not (itemNameWithoutExtension.Split("."c)(0) = dwgFileNameWithOutExtension Or itemNameWithoutExtension.Split("."c)(0) = XMLFilePath) Then Continue For
                         If itemNameWithoutExtension.Contains(".") Then
                             ' Everything from the first dot on is kept. Example: "AB_12.meta.xml"
                             ' has base "AB_12.meta", so itemName is ".meta" and the new name is
@@ -105,9 +103,10 @@ Public Class frmFileRename
                     Dim dwgFileNameWithOutExtension As String = Path.GetFileNameWithoutExtension(item)
                     ' Example: "AB_12.dwg" becomes "AB_12_CODE.dwg".
                     dwgNewName = dwgFileNameWithOutExtension & "_" & txtBatchGeoCode.Text & Path.GetExtension(dwgFileNameWithExtension)
+                    ' A drawing already ending with the code is skipped, and so are its companions.
+                    If dwgFileNameWithOutExtension.EndsWith("_" & txtBatchGeoCode.Text) Then Continue For
                     dicFileNamesCollection.Add(dwgFileNameWithExtension, dwgNewName)
                     Dim XMLFilePath = dwgFileNameWithOutExtension.Replace("_", "-")
-                    If dwgFileNameWithExtension.StartsWith(txtBatchGeoCode.Text) Then Continue For
                     Dim extension As String = "*.pdf,*.xml"
                     For Each item1 In Directory.GetFiles(SelectedFolderPath, "*.*")
                         Dim itemNameWithExtension As String = Path.GetFileName(item1)
@@ -115,7 +114,7 @@ Public Class frmFileRename
                         Dim itemExtension As String = Path.GetExtension(item1)
                         Dim itemName = String.Empty
                         dwgNewName = String.Empty
-                        If Not extension.Contains(Path.GetExtension(itemNameWithExtension)) OrElse Not (itemNameWithoutExtension.Contains(dwgFileNameWithOutExtension) Or itemNameWithoutExtension.Contains(XMLFilePath)) Then Continue For
+                        If Not extension.Split(","c).Contains("*" & Path.GetExtension(itemNameWithExtension)) OrElse Not (itemNameWithoutExtension.Split("."c)(0) = dwgFileNameWithOutExtension Or itemNameWithoutExtension.Split("."c)(0) = XMLFilePath) Then Continue For
                         If itemNameWithoutExtension.Contains(".") Then
                             itemName = itemNameWithoutExtension.Substring(itemNameWithoutExtension.IndexOf("."))
                             dwgNewName = dwgFileNameWithOutExtension & "_" & txtBatchGeoCode.Text & itemName & itemExtension
@@ -158,7 +157,8 @@ Public Class frmFileRename
         Dim dicNewFileNamesCollection = New Dictionary(Of String, String)
         XMLFiles = New List(Of String)
         For Each item As KeyValuePair(Of String, String) In dicFileNamesCollection
-            If item.Key = item.Value Then Continue For
+            ' A file already renamed, by an earlier click, is left as it is.
+            If item.Key = item.Value OrElse Not File.Exists(Path.Combine(SelectedFolderPath, item.Key)) Then Continue For
             My.Computer.FileSystem.RenameFile(Path.Combine(SelectedFolderPath, item.Key), item.Value)
 
             If Path.GetExtension(item.Value) = ".xml" Then XMLFiles.Add(item.Value)
@@ -198,9 +198,15 @@ Public Class frmFileRename
                 Dim xmlElements As XmlNodeList = xmlDoc.GetElementsByTagName("gmd:fileIdentifier")
 
                 If xmlElements IsNot Nothing AndAlso xmlElements.Count > 0 Then
-                    ' The current identifier must equal an old file name, extension included.
-                    ' Otherwise the indexer throws KeyNotFoundException.
-                    xmlElements(0).InnerText = dicFileNamesCollection(xmlElements(0).InnerText.ToString())
+                    ' The current identifier must equal an old file name, with or without ".xml"
+                    ' as Update XML DATA writes it, and keeps that form. Otherwise the indexer
+                    ' throws KeyNotFoundException.
+                    Dim identifier As String = xmlElements(0).InnerText.ToString()
+                    If dicFileNamesCollection.ContainsKey(identifier) Then
+                        xmlElements(0).InnerText = dicFileNamesCollection(identifier)
+                    Else
+                        xmlElements(0).InnerText = Path.GetFileNameWithoutExtension(dicFileNamesCollection(identifier & ".xml"))
+                    End If
                 End If
 
                 xmlDoc.Save(Path.Combine(SelectedFolderPath, item))
@@ -213,7 +219,7 @@ Public Class frmFileRename
 
     Private Sub cmdRevert_Click(sender As Object, e As EventArgs) Handles cmdRevert.Click
         For Each item As KeyValuePair(Of String, String) In dicFileNamesCollection
-            If item.Key = item.Value Then Continue For
+            If item.Key = item.Value OrElse Not File.Exists(Path.Combine(SelectedFolderPath, item.Value)) Then Continue For
             My.Computer.FileSystem.RenameFile(Path.Combine(SelectedFolderPath, item.Value), item.Key)
         Next
     End Sub
@@ -285,7 +291,7 @@ Public Class frmFileRename
             Dim xmlElements As XmlNodeList = xmlDoc.GetElementsByTagName("gmd:fileIdentifier")
 
             If xmlElements IsNot Nothing AndAlso xmlElements.Count > 0 Then
-                xmlElements(0).InnerText = xmlFileName.Replace(".xml", "").Trim()
+                xmlElements(0).InnerText = Path.GetFileNameWithoutExtension(xmlFileName).Trim()
             End If
 
             xmlDoc.Save(Path.Combine(SelectedFolderPath, xmlFileName))

@@ -50,8 +50,10 @@ Public Class FileRenameTests
                         Choose(dlg)
                         Click(dlg, "cmdRename")
                         Assert.Equal({"XY_AB_12.dwg > ", "XY_AB_12.pdf > ", "XY_AB_12.xml > "}, Rows(Find(Of DataGridView)(dlg, "dgvFileData")))
+                        ' A second click finds the files already renamed and leaves them as they are.
+                        Click(dlg, "cmdRename")
                         Click(dlg, "cmdClose")
-                    End Sub, PickFolder(folder), AddressOf PressOK)
+                    End Sub, PickFolder(folder), AddressOf PressOK, AddressOf PressOK)
         Assert.Equal({"XY_AB_12.dwg", "XY_AB_12.pdf", "XY_AB_12.xml", "ZZ.txt"}, Files())
         Assert.Equal("XY_AB_12.xml", Identifier("XY_AB_12.xml"))
     End Sub
@@ -61,6 +63,7 @@ Public Class FileRenameTests
         Rename_File(Sub(dlg)
                         Choose(dlg)
                         Click(dlg, "cmdRename")
+                        Click(dlg, "cmdRevert")
                         Click(dlg, "cmdRevert")
                         Click(dlg, "cmdClose")
                     End Sub, PickFolder(folder), AddressOf PressOK)
@@ -83,33 +86,37 @@ Public Class FileRenameTests
     End Sub
 
     <Fact>
-    Public Sub UpdateXmlData_SetsEachIdentifierToItsFileName()
+    Public Sub UpdateXmlData_SetsEachIdentifierToItsFileName_WhichARenameKeepsInStep()
         File.Copy(Path.Combine(folder, "AB-12.xml"), Path.Combine(folder, "CD_34.xml"))
         Rename_File(Sub(dlg)
                         Click(dlg, "cmdUpdateXML")
+                        Assert.Equal({"AB-12", "CD_34"}, {Identifier("AB-12.xml"), Identifier("CD_34.xml")})
+                        Choose(dlg)
+                        Click(dlg, "cmdRename")
                         Click(dlg, "cmdClose")
-                    End Sub, PickFolder(folder), AddressOf PressOK)
-        Assert.Equal({"AB-12", "CD_34"}, {Identifier("AB-12.xml"), Identifier("CD_34.xml")})
+                    End Sub, PickFolder(folder), AddressOf PressOK, PickFolder(folder), AddressOf PressOK)
+        Assert.Equal({"XY_AB_12", "CD_34"}, {Identifier("XY_AB_12.xml"), Identifier("CD_34.xml")})
     End Sub
 
     <Fact>
     Public Sub Preview_OtherModes_AndACodeAlreadyThere()
-        For Each name In {"XY_CD_34.dwg", "EF_56_XY.dwg"}
+        For Each name In {"XY_CD_34.dwg", "EF_56_XY.dwg", "AB_1.dwg"}
             File.WriteAllText(Path.Combine(folder, name), "x")
         Next
         Rename_File(Sub(dlg)
                         Choose(dlg)
                         Dim grid = Find(Of DataGridView)(dlg, "dgvFileData")
-                        ' Prefix + Add leaves out the drawing that already starts with the code.
-                        Assert.Equal({"AB-12.xml > XY_AB_12.xml", "AB_12.dwg > XY_AB_12.dwg", "AB_12.pdf > XY_AB_12.pdf", "EF_56_XY.dwg > XY_EF_56_XY.dwg"}, Rows(grid))
+                        ' Prefix + Add leaves out the drawing that already starts with the code, Suffix + Add the one
+                        ' that already ends with it; AB_12's companions are not AB_1's.
+                        Assert.Equal({"AB-12.xml > XY_AB_12.xml", "AB_1.dwg > XY_AB_1.dwg", "AB_12.dwg > XY_AB_12.dwg", "AB_12.pdf > XY_AB_12.pdf", "EF_56_XY.dwg > XY_EF_56_XY.dwg"}, Rows(grid))
                         Find(Of RadioButton)(dlg, "rdoSuffix").PerformClick()
-                        Assert.Equal({"AB-12.xml > AB_12_XY.xml", "AB_12.dwg > AB_12_XY.dwg", "AB_12.pdf > AB_12_XY.pdf", "EF_56_XY.dwg > EF_56_XY_XY.dwg",
+                        Assert.Equal({"AB-12.xml > AB_12_XY.xml", "AB_1.dwg > AB_1_XY.dwg", "AB_12.dwg > AB_12_XY.dwg", "AB_12.pdf > AB_12_XY.pdf",
                                       "XY_CD_34.dwg > XY_CD_34_XY.dwg"}, Rows(grid))
                         Find(Of RadioButton)(dlg, "rdoRemove").PerformClick()
-                        Assert.Equal({"AB-12.xml > AB-12.xml", "AB_12.dwg > AB_12.dwg", "AB_12.pdf > AB_12.pdf", "EF_56_XY.dwg > EF_56.dwg",
+                        Assert.Equal({"AB-12.xml > AB-12.xml", "AB_1.dwg > AB_1.dwg", "AB_12.dwg > AB_12.dwg", "AB_12.pdf > AB_12.pdf", "EF_56_XY.dwg > EF_56.dwg",
                                       "XY_CD_34.dwg > XY_CD_34.dwg", "ZZ.txt > ZZ.txt"}, Rows(grid))
                         Find(Of RadioButton)(dlg, "rdoPrefix").PerformClick()
-                        Assert.Equal({"AB-12.xml > AB-12.xml", "AB_12.dwg > AB_12.dwg", "AB_12.pdf > AB_12.pdf", "EF_56_XY.dwg > EF_56_XY.dwg",
+                        Assert.Equal({"AB-12.xml > AB-12.xml", "AB_1.dwg > AB_1.dwg", "AB_12.dwg > AB_12.dwg", "AB_12.pdf > AB_12.pdf", "EF_56_XY.dwg > EF_56_XY.dwg",
                                       "XY_CD_34.dwg > CD_34.dwg", "ZZ.txt > ZZ.txt"}, Rows(grid))
                         Click(dlg, "cmdClose")
                     End Sub, PickFolder(folder))
