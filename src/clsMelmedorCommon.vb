@@ -79,7 +79,6 @@ Public Class clsMelmedorCommon
                         Dim strLayerName As String = String.Empty
                         Dim lstColorLntpLnWt As New List(Of String)
                         Dim acLyrTblRec As LayerTableRecord = TryCast(acTrans.GetObject(acObjID, OpenMode.ForRead), LayerTableRecord)
-                        acLyrTblRec = acTrans.GetObject(acObjID, OpenMode.ForRead)
                         strLayerName = acLyrTblRec.Name
                         lstColorLntpLnWt.Add(acLyrTblRec.Color.ToString())
                         Dim acLinTblRec As LinetypeTableRecord = TryCast(acTrans.GetObject(acLyrTblRec.LinetypeObjectId, OpenMode.ForRead), LinetypeTableRecord)
@@ -159,7 +158,6 @@ Public Class clsMelmedorCommon
                     For Each acObjID As ObjectId In acBlkTbl
                         Dim acBlkTblRec As BlockTableRecord
                         acBlkTblRec = acTrans.GetObject(acObjID, OpenMode.ForRead)
-                        Dim thing As String = acBlkTblRec.Name.ToString
                         ' IsLayout skips the model space and paper space blocks; anonymous blocks are
                         ' still listed.
                         If acBlkTblRec.IsLayout = False Then lstBlocks.Add(acBlkTblRec.Name.ToString)
@@ -225,7 +223,7 @@ Public Class clsMelmedorCommon
         getAutoCADActiveDocument()
 
         Dim int3DPoly As Integer = 0
-        Dim nty As Integer = 0
+        Dim intLine As Integer = 0
         Dim strMSG_Addition As String = String.Empty
         Using acDoc.LockDocument
             Using acTrans As Transaction = acDB.TransactionManager.StartTransaction
@@ -242,7 +240,7 @@ Public Class clsMelmedorCommon
                         If acObjID.ObjectClass.Name = "AcDb3dPolyline" Then
                             int3DPoly += 1
                         ElseIf acObjID.ObjectClass.Name = "AcDbLine" Then
-                            nty += 1
+                            intLine += 1
                         End If
                     Next
                 End If
@@ -252,12 +250,12 @@ Public Class clsMelmedorCommon
                 ' The first true case wins, and with no matches the result is an empty string. For
                 ' example, 2 polylines and 0 lines give "3DPolyline (2 Off) Detected."
                 Select Case True
-                    Case int3DPoly > 0 AndAlso nty > 0
-                        strMSG_Addition = "3DPolyline (" & int3DPoly.ToString & "Off) and Line (" & nty.ToString & "Off) Detected."
-                    Case int3DPoly > 0 AndAlso nty = 0
+                    Case int3DPoly > 0 AndAlso intLine > 0
+                        strMSG_Addition = "3DPolyline (" & int3DPoly.ToString & "Off) and Line (" & intLine.ToString & "Off) Detected."
+                    Case int3DPoly > 0 AndAlso intLine = 0
                         strMSG_Addition = "3DPolyline (" & int3DPoly.ToString & " Off) Detected."
-                    Case int3DPoly = 0 AndAlso nty > 0
-                        strMSG_Addition = "Line (" & nty.ToString & "Off) Detected."
+                    Case int3DPoly = 0 AndAlso intLine > 0
+                        strMSG_Addition = "Line (" & intLine.ToString & "Off) Detected."
                 End Select
 
             End Using
