@@ -122,29 +122,27 @@ Public Class frmSpatial_Data_QA
             Dim blnNonCompliant As Boolean = False
             dgvLayers(intMspXcoord, intMspYcoord).Value = kvp.Key
             intMspXcoord += 1
-            Dim expr As Boolean = True
-            ' Comparing True with a condition is the same as testing the condition. Only the first
-            ' mismatch is reported per layer, in the order colour, line type, line weight. Value
-            ' indexes 0, 1 and 2 must hold those three properties in that order in both
+            ' Only the first mismatch is reported per layer, in the order colour, line type, line
+            ' weight. Value indexes 0, 1 and 2 must hold those three properties in that order in both
             ' dictionaries. A missing layer adds to NONCompliantLayer neither here nor below.
-            If expr = (Not dicDrg_Table_Layers.ContainsKey(kvp.Key)) Then
+            If Not dicDrg_Table_Layers.ContainsKey(kvp.Key) Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "MISSING LAYER"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 tblMissingLayer += 1
                 DrgMissingLayer += 1
-            ElseIf expr = (kvp.Value(0).ToString <> dicDrg_Table_Layers(kvp.Key).ToList()(0).ToString) Then
+            ElseIf kvp.Value(0).ToString <> dicDrg_Table_Layers(kvp.Key).ToList()(0).ToString Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LAYER COLOR NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 tblColorMisMatch += 1
                 NONCompliantLayer += 1
                 blnNonCompliant = True
-            ElseIf expr = (kvp.Value(1).ToString <> dicDrg_Table_Layers(kvp.Key).ToList()(1).ToString) Then
+            ElseIf kvp.Value(1).ToString <> dicDrg_Table_Layers(kvp.Key).ToList()(1).ToString Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LINE TYPE NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 tblLineTypeMisMatch += 1
                 NONCompliantLayer += 1
                 blnNonCompliant = True
-            ElseIf expr = (kvp.Value(2).ToString <> dicDrg_Table_Layers(kvp.Key).ToList()(2).ToString) Then
+            ElseIf kvp.Value(2).ToString <> dicDrg_Table_Layers(kvp.Key).ToList()(2).ToString Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LINE WIGHT NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 tblLineWtMisMatch += 1
@@ -155,23 +153,22 @@ Public Class frmSpatial_Data_QA
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Blue
                 CompliantLayer += 1
             End If
-            Dim expr2 As Boolean = True
 
             ' This second check overwrites the remark written by the table check. So a
             ' drawing-level non-BYLAYER value replaces "GOOD TO GO" or a table mismatch text.
             ' UCase makes the BYLAYER test case-insensitive. Layers absent from
             ' dicActive_DWG_Layers are skipped.
-            If expr2 = (dicActive_DWG_Layers.ContainsKey(kvp.Key) AndAlso UCase(dicActive_DWG_Layers(kvp.Key).ToList()(0).ToString) <> "BYLAYER") Then
+            If dicActive_DWG_Layers.ContainsKey(kvp.Key) AndAlso UCase(dicActive_DWG_Layers(kvp.Key).ToList()(0).ToString) <> "BYLAYER" Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LAYER COLOR NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 DrgColorMisMatch += 1
                 If Not blnNonCompliant Then NONCompliantLayer += 1
-            ElseIf expr2 = (dicActive_DWG_Layers.ContainsKey(kvp.Key) AndAlso UCase(dicActive_DWG_Layers(kvp.Key).ToList()(1).ToString) <> "BYLAYER") Then
+            ElseIf dicActive_DWG_Layers.ContainsKey(kvp.Key) AndAlso UCase(dicActive_DWG_Layers(kvp.Key).ToList()(1).ToString) <> "BYLAYER" Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LINE TYPE NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 DrgLineTypeMisMatch += 1
                 If Not blnNonCompliant Then NONCompliantLayer += 1
-            ElseIf expr2 = (dicActive_DWG_Layers.ContainsKey(kvp.Key) AndAlso UCase(dicActive_DWG_Layers(kvp.Key).ToList()(2).ToString) <> "BYLAYER") Then
+            ElseIf dicActive_DWG_Layers.ContainsKey(kvp.Key) AndAlso UCase(dicActive_DWG_Layers(kvp.Key).ToList()(2).ToString) <> "BYLAYER" Then
                 dgvLayers(intMspXcoord, intMspYcoord).Value = "LINE WIGHT NON COMPLIANCE"
                 dgvLayers(intMspXcoord, intMspYcoord).Style.ForeColor = Color.Red
                 DrgLineWtMisMatch += 1
@@ -280,25 +277,22 @@ Public Class frmSpatial_Data_QA
     ''' <summary>
     ''' Contains matches the code anywhere in the string. AC1032 sets the flag False and the other
     ''' listed codes set it True. Any other input leaves blnFinalVersion as it was, which is False
-    ''' until first set. The Boolean is returned as a String and converted back where it is
-    ''' compared.
+    ''' until first set.
     ''' </summary>
-    Private Function CheckDRGVersion(ByVal CurVersion As String) As String
-        Dim expr As Boolean = True
-
-        If expr = CurVersion.Contains("AC1032") Then
+    Private Function CheckDRGVersion(ByVal CurVersion As String) As Boolean
+        If CurVersion.Contains("AC1032") Then
             blnFinalVersion = False
-        ElseIf expr = CurVersion.Contains("AC1027") Then
+        ElseIf CurVersion.Contains("AC1027") Then
             blnFinalVersion = True
-        ElseIf expr = CurVersion.Contains("AC1024") Then
+        ElseIf CurVersion.Contains("AC1024") Then
             blnFinalVersion = True
-        ElseIf expr = CurVersion.Contains("AC1021") Then
+        ElseIf CurVersion.Contains("AC1021") Then
             blnFinalVersion = True
-        ElseIf expr = CurVersion.Contains("AC1018") Then
+        ElseIf CurVersion.Contains("AC1018") Then
             blnFinalVersion = True
-        ElseIf expr = CurVersion.Contains("AC1015") Then
+        ElseIf CurVersion.Contains("AC1015") Then
             blnFinalVersion = True
-        ElseIf expr = CurVersion.Contains("AC1014") Then
+        ElseIf CurVersion.Contains("AC1014") Then
             blnFinalVersion = True
         End If
         Return blnFinalVersion
