@@ -12,9 +12,8 @@ Public Class frmSpatial_Data_QA
     Private NewLayer As Integer
     Private CompliantLayer As Integer
     Private NONCompliantLayer As Integer
-    Private lstBlkCount As Integer
+    Private blkTemplateCount As Integer
     Private blnFinalVersion As Boolean = False
-    Private blnWrongVersion As Boolean = False
     Private blkMissing As Integer
     Private blkNewCount As Integer
 
@@ -73,7 +72,7 @@ Public Class frmSpatial_Data_QA
         Me.Close()
     End Sub
     Private Sub Update_MSP_DataGrid(ByVal dicLayer_Names As Dictionary(Of String, List(Of String)), ByVal lstDWT_Block_Names As List(Of String))
-        lstBlkCount = 0
+        blkTemplateCount = 0
         clsMelmedorCommon.Active_Drg_Layers()
         clsMelmedorCommon.Active_Object_Layers()
         dgvLayers.Columns(0).Width = 165
@@ -231,7 +230,7 @@ Public Class frmSpatial_Data_QA
         blkMissing = 0
         blkNewCount = 0
 
-        lstBlkCount = lstDWT_Block_Names.Count
+        blkTemplateCount = lstDWT_Block_Names.Count
         For Each item In lstDWT_Block_Names
             dgvMSPBlock(intMspXcoord, intMspYcoord).Value = item
             ' Template blocks count as present only if they are in use. New blocks are taken from
@@ -267,7 +266,7 @@ Public Class frmSpatial_Data_QA
 
         ' Removes the spare row. If both lists are empty, this removes the only row.
         dgvMSPBlock.Rows.RemoveAt(dgvMSPBlock.RowCount - 1)
-        lblBlocksTotal.Text = "SDMP Template Count: " & lstBlkCount.ToString
+        lblBlocksTotal.Text = "SDMP Template Count: " & blkTemplateCount.ToString
         lblMissingBlocks.Text = "Blocks Missing: " & blkMissing.ToString
         lblBlocksNewBlocks.Text = "NEW Blocks(Table): " & blkNewCount.ToString
         lblBlockCountInDrg.Text = "Blocks In Drawing: " & lstInUse_DWG_Blocks.Count.ToString
@@ -439,7 +438,7 @@ Public Class frmSpatial_Data_QA
             xlWorkSheet.Range("B5").Interior.Color = ColorTranslator.ToOle(Color.IndianRed)
         End If
 
-        xlWorkSheet.Range("B8").Value = lstBlkCount.ToString
+        xlWorkSheet.Range("B8").Value = blkTemplateCount.ToString
         xlWorkSheet.Range("B9").Value = blkMissing.ToString
         xlWorkSheet.Range("B10").Value = lstInUse_DWG_Blocks.Count.ToString
         xlWorkSheet.Range("B11").Value = blkNewCount.ToString
