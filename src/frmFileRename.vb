@@ -55,7 +55,7 @@ Public Class frmFileRename
                     dwgNewName = txtBatchGeoCode.Text & "_" & dwgFileNameWithExtension
                     ' The hyphen form lets companions named "AB-12.xml" match drawing "AB_12.dwg".
                     ' They are renamed to the underscore form, e.g. "CODE_AB_12.xml".
-                    Dim XMLFilePath = dwgFileNameWithOutExtension.Replace("_", "-")
+                    Dim dwgHyphenName = dwgFileNameWithOutExtension.Replace("_", "-")
                     ' A drawing already starting with the code is skipped, and so are its
                     ' companions, so adding twice does not double the prefix.
                     If dwgFileNameWithExtension.StartsWith(txtBatchGeoCode.Text) Then Continue For
@@ -69,7 +69,7 @@ Public Class frmFileRename
                         dwgNewName = String.Empty
                         ' Both tests are case-sensitive. ".PDF" is not matched, and the name up to
                         ' its first dot must be the drawing's, so "AB_123.pdf" is not drawing "AB_12"'s.
-                        If Not extension.Split(","c).Contains("*" & Path.GetExtension(itemNameWithExtension)) OrElse Not (itemNameWithoutExtension.Split("."c)(0) = dwgFileNameWithOutExtension Or itemNameWithoutExtension.Split("."c)(0) = XMLFilePath) Then Continue For
+                        If Not extension.Split(","c).Contains("*" & Path.GetExtension(itemNameWithExtension)) OrElse Not (itemNameWithoutExtension.Split("."c)(0) = dwgFileNameWithOutExtension Or itemNameWithoutExtension.Split("."c)(0) = dwgHyphenName) Then Continue For
                         If itemNameWithoutExtension.Contains(".") Then
                             ' Everything from the first dot on is kept. Example: "AB_12.meta.xml"
                             ' has base "AB_12.meta", so itemName is ".meta" and the new name is
@@ -106,7 +106,7 @@ Public Class frmFileRename
                     ' A drawing already ending with the code is skipped, and so are its companions.
                     If dwgFileNameWithOutExtension.EndsWith("_" & txtBatchGeoCode.Text) Then Continue For
                     dicFileNamesCollection.Add(dwgFileNameWithExtension, dwgNewName)
-                    Dim XMLFilePath = dwgFileNameWithOutExtension.Replace("_", "-")
+                    Dim dwgHyphenName = dwgFileNameWithOutExtension.Replace("_", "-")
                     Dim extension As String = "*.pdf,*.xml"
                     For Each item1 In Directory.GetFiles(SelectedFolderPath, "*.*")
                         Dim itemNameWithExtension As String = Path.GetFileName(item1)
@@ -114,7 +114,7 @@ Public Class frmFileRename
                         Dim itemExtension As String = Path.GetExtension(item1)
                         Dim itemName = String.Empty
                         dwgNewName = String.Empty
-                        If Not extension.Split(","c).Contains("*" & Path.GetExtension(itemNameWithExtension)) OrElse Not (itemNameWithoutExtension.Split("."c)(0) = dwgFileNameWithOutExtension Or itemNameWithoutExtension.Split("."c)(0) = XMLFilePath) Then Continue For
+                        If Not extension.Split(","c).Contains("*" & Path.GetExtension(itemNameWithExtension)) OrElse Not (itemNameWithoutExtension.Split("."c)(0) = dwgFileNameWithOutExtension Or itemNameWithoutExtension.Split("."c)(0) = dwgHyphenName) Then Continue For
                         If itemNameWithoutExtension.Contains(".") Then
                             itemName = itemNameWithoutExtension.Substring(itemNameWithoutExtension.IndexOf("."))
                             dwgNewName = dwgFileNameWithOutExtension & "_" & txtBatchGeoCode.Text & itemName & itemExtension
@@ -166,8 +166,7 @@ Public Class frmFileRename
             dicNewFileNamesCollection.Add(item.Value, "")
         Next
 
-        Dim lstRenamedFiles As List(Of String) = dicFileNamesCollection.Values.ToList()
-        Dim columnName As Integer = 0
+        Dim columnIndex As Integer = 0
         Dim rowIndex As Integer = 0
         dgvFileData.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         dgvFileData.RowTemplate.Height = 20
@@ -177,8 +176,8 @@ Public Class frmFileRename
         dgvFileData.ColumnHeadersDefaultCellStyle.BackColor = Color.Plum
         For Each file In dicNewFileNamesCollection
             dgvFileData.Rows.Add()
-            dgvFileData(columnName, rowIndex).Value = file.Key
-            dgvFileData(columnName + 1, rowIndex).Value = file.Value
+            dgvFileData(columnIndex, rowIndex).Value = file.Key
+            dgvFileData(columnIndex + 1, rowIndex).Value = file.Value
             rowIndex += 1
         Next
 
@@ -243,7 +242,7 @@ Public Class frmFileRename
     End Sub
 
     Private Sub Update_dgvFileData()
-        Dim columnName As Integer = 0
+        Dim columnIndex As Integer = 0
         Dim rowIndex As Integer = 0
         dgvFileData.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         dgvFileData.RowTemplate.Height = 20
@@ -253,8 +252,8 @@ Public Class frmFileRename
         dgvFileData.ColumnHeadersDefaultCellStyle.BackColor = Color.Plum
         For Each file In dicFileNamesCollection
             dgvFileData.Rows.Add()
-            dgvFileData(columnName, rowIndex).Value = file.Key
-            dgvFileData(columnName + 1, rowIndex).Value = file.Value
+            dgvFileData(columnIndex, rowIndex).Value = file.Key
+            dgvFileData(columnIndex + 1, rowIndex).Value = file.Value
             rowIndex += 1
         Next
 
@@ -282,8 +281,8 @@ Public Class frmFileRename
         If String.IsNullOrEmpty(SelectedFolderPath) Then Return
         XMLFiles = New List(Of String)
         ' On Windows the match is case-insensitive.
-        Dim allDWGFilePaths As String() = Directory.GetFiles(SelectedFolderPath, "*.xml")
-        For Each item In allDWGFilePaths
+        Dim allXMLFilePaths As String() = Directory.GetFiles(SelectedFolderPath, "*.xml")
+        For Each item In allXMLFilePaths
             Dim xmlFileName As String = Path.GetFileName(item)
             Dim xmlDoc As XmlDocument = New XmlDocument()
             xmlDoc.XmlResolver = Nothing
