@@ -185,7 +185,6 @@ Public Class clsMelmedorCommon
             Using acTrans As Transaction = acDB.TransactionManager.StartTransaction
                 Dim acBlkTbl As BlockTable = acTrans.GetObject(acDB.BlockTableId, OpenMode.ForRead)
                 For Each acObjID As ObjectId In acBlkTbl
-                    Dim strBlockName As String = String.Empty
                     Dim acBlkTblRec As BlockTableRecord
                     acBlkTblRec = acTrans.GetObject(acObjID, OpenMode.ForRead)
                     If acBlkTblRec.IsLayout = False Then lstActive_DWG_Blocks.Add(acBlkTblRec.Name.ToString)
